@@ -17,6 +17,17 @@ Public Class mixiWatcher
     Public wGuid As Guid
     Public uGuid As Guid
 
+    Public Sub New()
+        MyBase.New()
+
+        ' この呼び出しは Windows フォーム デザイナで必要です。
+        InitializeComponent()
+
+        ' SetSite asks the site for the browser: IID_IWebBrowserApp, as IID_IUnknown
+        wGuid = New Guid("0002DF05-0000-0000-C000-000000000046")
+        uGuid = New Guid("00000000-0000-0000-C000-000000000046")
+    End Sub
+
     Public Overrides Sub SetSite(ByVal pUnkSite As Object)
         Dim pInputObjectSite As IInputObjectSite
         Dim pInputObjectSite2 As IInputObjectSite
