@@ -18,17 +18,13 @@ Namespace BandObjectLib
         TaskbarToolBar = 4
     End Enum
 
-    ' The name and style a band is registered under.
+    ' The name and style a band is registered under; nothing registers bands here.
     <AttributeUsage(AttributeTargets.Class)> Public Class BandObjectAttribute
         Inherits Attribute
 
-        Public ReadOnly Name As String
-        Public ReadOnly Style As BandObjectStyle
         Public HelpText As String
 
         Public Sub New(ByVal name As String, ByVal style As BandObjectStyle)
-            Me.Name = name
-            Me.Style = style
         End Sub
     End Class
 
