@@ -1,6 +1,4 @@
 ' Stand-in for mshtml, Internet Explorer's HTML document: the page's named fields and their values.
-Imports System.Collections.Generic
-
 Namespace mshtml
 
     ' A named form field of the page.
