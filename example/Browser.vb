@@ -1,9 +1,8 @@
 ' Plays Internet Explorer's part for the band: a window with the band as its toolbar, the address
-' box and the page's diary_body field; the site that hands the band its browser; navigating on
-' Enter and quitting the browser when the window closes.
+' box and the page's diary_body field; handing the band its browser; navigating on Enter and
+' quitting the browser when the window closes.
 Public Class Browser
     Inherits Form
-    Implements IInputObjectSite, _IServiceProvider
 
     Private ReadOnly IE As New WebBrowserClass
     Private ReadOnly Field As New mshtml.HTMLElement With {.name = "diary_body", .value = ""}
@@ -15,15 +14,10 @@ Public Class Browser
         Controls.AddRange(New Control() {Body, Address, band})
         Text = "mixiWatcher example"
         IE.Document.elements.Add(Field)
-        band.SetSite(Me)
-        ' Mono has no COM: SetSite's CreateWrapperOfType refuses the managed browser, so hand it over.
+        ' Mono has no COM: SetSite's CreateWrapperOfType would refuse the managed browser, so hand it over.
         band.IE = IE
         IE.Navigate(url)
         Address.Text = IE.LocationURL
-    End Sub
-
-    Public Sub QueryService(ByRef guid As Guid, ByRef riid As Guid, ByRef Obj As Object) Implements _IServiceProvider.QueryService
-        Obj = If(guid = New Guid("0002DF05-0000-0000-C000-000000000046"), IE, Nothing)
     End Sub
 
     Private Sub Address_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles Address.KeyDown

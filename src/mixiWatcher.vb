@@ -35,8 +35,8 @@ Public Class mixiWatcher
         Dim obj As Object
         Dim objWebBrowser As WebBrowserClass
 
-        ' Any failure while reaching the browser is swallowed and leaves IE unset, so neither
-        ' handler below runs.
+        ' Any failure while reaching the browser leaves IE unset, so neither handler below runs;
+        ' the user is told that the diary is not guarded.
         Try
             pInputObjectSite = pUnkSite
             If Not IsNothing(pInputObjectSite) Then
@@ -53,6 +53,7 @@ Public Class mixiWatcher
             End If
 
         Catch ex As Exception
+            MsgBox("Internet Explorerに接続できないため日記を保護できません" & vbCrLf & ex.Message, MsgBoxStyle.Exclamation, sPGMNM)
         End Try
     End Sub
 

@@ -50,10 +50,11 @@ Public Class BandTests
     End Class
 
     <Fact>
-    Public Sub SetSiteAsksForTheBrowser()
+    Public Sub SetSiteAsksForTheBrowserAndSaysWhenItGetsNone()
         Dim site As New Site
-        Call New mixiWatcher.mixiWatcher().SetSite(site)
+        Dim shown = Answer(Sub(f) f.DialogResult = DialogResult.OK, Sub() Call New mixiWatcher.mixiWatcher().SetSite(site))
         Assert.Equal({New Guid("0002DF05-0000-0000-C000-000000000046"), New Guid("00000000-0000-0000-C000-000000000046")}, site.Asked)
+        Assert.Equal("mixi監視バー", Assert.Single(shown).Text)
     End Sub
 
 End Class
