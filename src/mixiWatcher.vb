@@ -116,7 +116,7 @@ Public Class mixiWatcher
         Dim sFil As String
         Dim swWRT As System.IO.StreamWriter
         sFil = Application.StartupPath & "\Backup\" & Now.ToString("yyyyMMddHHmmss") & ".txt"
-        swWRT = New System.IO.StreamWriter(sFil, False, System.Text.Encoding.ASCII)
+        swWRT = New System.IO.StreamWriter(sFil, False, System.Text.Encoding.UTF8)
         swWRT.Write(sTxt)
         swWRT.Close()
     End Sub
