@@ -42,7 +42,7 @@ Public Class frmInfo
 
 
         sVer = "Version " & oAssemblyName.Version.Major & "." & _
-            oAssemblyName.Version.Build & "." & oAssemblyName.Version.Minor
+            oAssemblyName.Version.Minor & "." & oAssemblyName.Version.Build
 
         oAssemblyName = Nothing
 
