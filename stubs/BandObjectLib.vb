@@ -1,5 +1,5 @@
 ' Stand-in for BandObjectLib, the base that makes a UserControl a toolbar band of Internet Explorer.
-' There is no COM here: the host (the example, or a test) creates the band and calls SetSite itself.
+' There is no COM here: a test creates the band and calls SetSite itself; the example hands the browser over.
 Namespace BandObjectLib
 
     Public Class BandObject
