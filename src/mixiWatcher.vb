@@ -30,7 +30,6 @@ Public Class mixiWatcher
 
     Public Overrides Sub SetSite(ByVal pUnkSite As Object)
         Dim pInputObjectSite As IInputObjectSite
-        Dim pInputObjectSite2 As IInputObjectSite
         Dim psp As _IServiceProvider
         Dim obj As Object
         Dim objWebBrowser As WebBrowserClass
