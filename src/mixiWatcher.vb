@@ -1,7 +1,6 @@
 Imports BandObjectLib
 Imports SHDocVw
 Imports System.Runtime.InteropServices
-Imports System.Text
 ''' <summary>
 ''' The Guid is the COM identity the toolbar is registered under; changing it makes the host
 ''' treat it as a different band.
