@@ -91,13 +91,13 @@ Public Class mixiWatcher
     ''' Reads the first element named diary_body; any exception leaves the result Nothing.
     ''' </summary>
     Private Function GetTxt() As String
-        Dim dele As mshtml.HTMLDocumentClass
+        Dim oDoc As mshtml.HTMLDocumentClass
         Dim eleNm As mshtml.IHTMLElementCollection
         Dim sTxt As String
 
         Try
-            dele = IE.Document
-            eleNm = dele.getElementsByName("diary_body")
+            oDoc = IE.Document
+            eleNm = oDoc.getElementsByName("diary_body")
             If Not IsNothing(eleNm) Then
                 If Not IsNothing(eleNm.item(0).value) Then
                     sTxt = eleNm.item(0).value
