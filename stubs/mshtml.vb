@@ -15,8 +15,8 @@ Namespace mshtml
 
         Public ReadOnly elements As New List(Of HTMLElement)
 
-        Public Function getElementsByName(ByVal v As String) As IHTMLElementCollection
-            Return New HTMLElementCollection(elements.FindAll(Function(e) e.name = v))
+        Public Function getElementsByName(ByVal name As String) As IHTMLElementCollection
+            Return New HTMLElementCollection(elements.FindAll(Function(e) e.name = name))
         End Function
 
     End Class
